@@ -3,7 +3,7 @@ Public Class byou
         ' This snaps down to the cell's corner, for example 75 becomes 64.
         waku32 = Int(xy / 32) * 32
     End Function
-    Sub byouga(img As Image, x As Long, y As Long, zahyou(,) As Color, yukanado(,) As Long, moji(,) As String, mojicolor(,) As Color, jyoutai As Control, wakutype As Long, xmiti(,) As Long, xmiticolor(,) As Color, ymiti(,) As Long, ymiticolor(,) As Color)
+    Sub byouga(img As Image, x As Long, y As Long, zahyou(,) As Color, yukanado(,) As Long, moji(,) As String, mojicolor(,) As Color, jyoutai As Control, ByRef wakutype As Long, xmiti(,) As Long, xmiticolor(,) As Color, ymiti(,) As Long, ymiticolor(,) As Color)
         Dim wakuxx, wakuyy As Long
         wakuxx = waku32(x)
         wakuyy = waku32(y)
@@ -117,16 +117,16 @@ Public Class byou
                 ' On the boundary angles 45, 135, 225 and 315, the earlier branch wins. Any angle
                 ' outside 0 to 360 leaves wakutype as it was passed in.
                 If (45 >= kakudo And kakudo >= 0) Or (360 >= kakudo And kakudo >= 315) Then
-                    '右
+                    '上
                     wakutype = 3
                 ElseIf (135 >= kakudo And kakudo >= 45) Then
-                    '下
+                    '右
                     wakutype = 4
                 ElseIf (225 >= kakudo And kakudo >= 135) Then
-                    '左
+                    '下
                     wakutype = 5
                 ElseIf (315 >= kakudo And kakudo >= 225) Then
-                    '上
+                    '左
                     wakutype = 2
                 End If
             End If
