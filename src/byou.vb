@@ -35,6 +35,7 @@ Public Class byou
                 If xmiti(column, row) <> 0 Then
                     mojibrush = New SolidBrush(xmiticolor(column, row))
                     g.FillRectangle(mojibrush, column * 32 + 12, row * 32 - 18, 8, 36)
+                    mojibrush.Dispose()
                 End If
             Next
         Next
@@ -45,6 +46,7 @@ Public Class byou
                     ' A horizontal bar is 36 by 8 and centred on the cell's left edge, joining the
                     ' cell to the one on its left.
                     g.FillRectangle(mojibrush, column * 32 - 18, row * 32 + 12, 36, 8)
+                    mojibrush.Dispose()
                 End If
             Next
         Next
@@ -92,6 +94,7 @@ Public Class byou
                         Case 39
                             g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32, 24, 32)
                     End Select
+                    zahyoubrush.Dispose()
                 End If
             Next
         Next
@@ -105,6 +108,8 @@ Public Class byou
                     Dim drawFont As New Font("メイリオ", 15, FontStyle.Bold)
                     Dim drawBrush As New SolidBrush(mojicolor(column, row))
                     g.DrawString(moji(column, row), drawFont, drawBrush, column * 32 + 3, row * 32 + 3)
+                    drawFont.Dispose()
+                    drawBrush.Dispose()
                 End If
             Next
         Next
@@ -196,6 +201,8 @@ Public Class byou
         g.Dispose()
         pictureGraphics.Dispose()
         penwhite.Dispose()
+        blackbrush.Dispose()
+        edgepen.Dispose()
     End Sub
 
 End Class
