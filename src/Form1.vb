@@ -1,7 +1,7 @@
 Public Class Form1
     ' The map state that byou.byouga draws. The arrays take index 50 so that a link on the right
     ' or bottom edge of the last cell has a place; byouga draws 0 to 49.
-    Public zahyou(50, 50), mojicolor(50, 50), xmiticolor(50, 50), ymiticolor(50, 50) As Color
+    Public yukacolor(50, 50), mojicolor(50, 50), xmiticolor(50, 50), ymiticolor(50, 50) As Color
     Public yukanado(50, 50), xmiti(50, 50), ymiti(50, 50) As Long
     Public moji(50, 50) As String
     Public jyoutai As Control
@@ -18,7 +18,7 @@ Public Class Form1
     Sub byouga(x As Long, y As Long)
         ' byouga leaves wakutype as it is over the headers, where no frame is to show.
         wakutype = 0
-        byou1.byouga(img, x, y, zahyou, yukanado, moji, mojicolor, jyoutai, wakutype, xmiti, xmiticolor, ymiti, ymiticolor)
+        byou1.byouga(img, x, y, yukacolor, yukanado, moji, mojicolor, jyoutai, wakutype, xmiti, xmiticolor, ymiti, ymiticolor)
     End Sub
 
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
@@ -45,7 +45,7 @@ Public Class Form1
         Select Case jyoutai.Tag
             Case "yuka"
                 yukanado(column, row) = ComboBox1.SelectedItem
-                zahyou(column, row) = Button1.BackColor
+                yukacolor(column, row) = Button1.BackColor
             Case "moji"
                 moji(column, row) = TextBox1.Text
                 mojicolor(column, row) = Button1.BackColor

@@ -3,7 +3,7 @@ Public Class byou
         ' This snaps down to the cell's corner, for example 75 becomes 64.
         waku32 = Int(xy / 32) * 32
     End Function
-    Sub byouga(img As Image, x As Long, y As Long, zahyou(,) As Color, yukanado(,) As Long, moji(,) As String, mojicolor(,) As Color, jyoutai As Control, ByRef wakutype As Long, xmiti(,) As Long, xmiticolor(,) As Color, ymiti(,) As Long, ymiticolor(,) As Color)
+    Sub byouga(img As Image, x As Long, y As Long, yukacolor(,) As Color, yukanado(,) As Long, moji(,) As String, mojicolor(,) As Color, jyoutai As Control, ByRef wakutype As Long, xmiti(,) As Long, xmiticolor(,) As Color, ymiti(,) As Long, ymiticolor(,) As Color)
         Dim wakuxx, wakuyy As Long
         wakuxx = waku32(x)
         wakuyy = waku32(y)
@@ -51,50 +51,50 @@ Public Class byou
             Next
         Next
         'Step1 塗る場所
-        Dim zahyoubrush As SolidBrush
+        Dim yukabrush As SolidBrush
         For row = 0 To 49
             For column = 0 To 49
                 '床
                 If yukanado(column, row) <> 0 Then
-                    zahyoubrush = New SolidBrush(zahyou(column, row))
+                    yukabrush = New SolidBrush(yukacolor(column, row))
                     ' The code sets which sides keep a 4-pixel gap. For example, 11 fills the
                     ' whole cell and 2 leaves a gap on all four sides. Any code not listed draws
                     ' nothing.
                     Select Case yukanado(column, row)
                         Case 4
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32 + 4, 28, 28)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32 + 4, 28, 28)
                         Case 9
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32 + 4, 32, 28)
+                            g.FillRectangle(yukabrush, column * 32, row * 32 + 4, 32, 28)
                         Case 5
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32 + 4, 28, 28)
+                            g.FillRectangle(yukabrush, column * 32, row * 32 + 4, 28, 28)
                         Case 8
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32, 28, 32)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32, 28, 32)
                         Case 11
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32, 32, 32)
+                            g.FillRectangle(yukabrush, column * 32, row * 32, 32, 32)
                         Case 10
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32, 28, 32)
+                            g.FillRectangle(yukabrush, column * 32, row * 32, 28, 32)
                         Case 3
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32, 28, 28)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32, 28, 28)
                         Case 7
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32, 32, 28)
+                            g.FillRectangle(yukabrush, column * 32, row * 32, 32, 28)
                         Case 6
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32, 28, 28)
+                            g.FillRectangle(yukabrush, column * 32, row * 32, 28, 28)
                         Case 2
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32 + 4, 24, 24)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32 + 4, 24, 24)
                         Case 34
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32 + 4, 24, 28)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32 + 4, 24, 28)
                         Case 37
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32 + 4, 28, 24)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32 + 4, 28, 24)
                         Case 36
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32, 24, 28)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32, 24, 28)
                         Case 35
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32 + 4, 28, 24)
+                            g.FillRectangle(yukabrush, column * 32, row * 32 + 4, 28, 24)
                         Case 38
-                            g.FillRectangle(zahyoubrush, column * 32, row * 32 + 4, 32, 24)
+                            g.FillRectangle(yukabrush, column * 32, row * 32 + 4, 32, 24)
                         Case 39
-                            g.FillRectangle(zahyoubrush, column * 32 + 4, row * 32, 24, 32)
+                            g.FillRectangle(yukabrush, column * 32 + 4, row * 32, 24, 32)
                     End Select
-                    zahyoubrush.Dispose()
+                    yukabrush.Dispose()
                 End If
             Next
         Next

@@ -81,7 +81,7 @@ Public Class Form1Tests
         Assert.Equal(24 * 28, CountIn(34, 2, Color.Red))
         Assert.Equal(Color.Red.ToArgb(), Pixel(34 * 32 + 16, 2 * 32 + 31))
         f.yukanado(20, 2) = 1
-        f.zahyou(20, 2) = Color.Red
+        f.yukacolor(20, 2) = Color.Red
         Move(0, 0)
         Assert.Equal(0, CountIn(20, 2, Color.Red))
     End Sub
