@@ -27,26 +27,26 @@ Public Class byou
 
         'Step0 磁石
         Dim row, column As Integer
-        Dim mojibrush As SolidBrush
+        Dim mitibrush As SolidBrush
         ' Links are drawn before floors so a floor covers the middle of a bar. Each bar is 8 by 36
         ' and centred on the cell's top edge, so it joins that cell to the one above.
         For row = 0 To 49
             For column = 0 To 49
                 If xmiti(column, row) <> 0 Then
-                    mojibrush = New SolidBrush(xmiticolor(column, row))
-                    g.FillRectangle(mojibrush, column * 32 + 12, row * 32 - 18, 8, 36)
-                    mojibrush.Dispose()
+                    mitibrush = New SolidBrush(xmiticolor(column, row))
+                    g.FillRectangle(mitibrush, column * 32 + 12, row * 32 - 18, 8, 36)
+                    mitibrush.Dispose()
                 End If
             Next
         Next
         For row = 0 To 49
             For column = 0 To 49
                 If ymiti(column, row) <> 0 Then
-                    mojibrush = New SolidBrush(ymiticolor(column, row))
+                    mitibrush = New SolidBrush(ymiticolor(column, row))
                     ' A horizontal bar is 36 by 8 and centred on the cell's left edge, joining the
                     ' cell to the one on its left.
-                    g.FillRectangle(mojibrush, column * 32 - 18, row * 32 + 12, 36, 8)
-                    mojibrush.Dispose()
+                    g.FillRectangle(mitibrush, column * 32 - 18, row * 32 + 12, 36, 8)
+                    mitibrush.Dispose()
                 End If
             Next
         Next
