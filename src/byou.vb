@@ -159,12 +159,11 @@ Public Class byou
         ' spill past row 0 or column 0 are hidden. It stops at 31 so the edge line can go at 31.
         g.FillRectangle(blackbrush, 0, 0, 31, 32 * 49 + 32)
         g.FillRectangle(blackbrush, 0, 0, 32 * 49 + 32, 31)
-        Dim indexXx, indexYy As Integer
-        For indexXx = 1 To max
-            g.DrawLine(karapen, indexXx * 32, 0, indexXx * 32, 31)
+        For indexX = 1 To max
+            g.DrawLine(karapen, indexX * 32, 0, indexX * 32, 31)
         Next
-        For indexYy = 1 To max
-            g.DrawLine(karapen, 0, indexYy * 32, 31, indexYy * 32)
+        For indexY = 1 To max
+            g.DrawLine(karapen, 0, indexY * 32, 31, indexY * 32)
         Next
         '数字と英語
         Dim numberFont As New Font("メイリオ", 12)
