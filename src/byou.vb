@@ -171,7 +171,7 @@ Public Class byou
         For bx = 1 To 9
             g.DrawString(Str(bx), numberFont, Brushes.White, 0, bx * 32 + 3)
         Next
-        For by = 10 To 50
+        For by = 10 To max
             ' Str pads positive numbers with a leading space, so two-digit rows are moved 5 pixels
             ' left to fit.
             g.DrawString(Str(by), numberFont, Brushes.White, -5, by * 32 + 3)
@@ -180,7 +180,7 @@ Public Class byou
         For xj = 1 To 26
             g.DrawString(Chr(xj + 64), numberFont, Brushes.White, xj * 32 + 8, 5)
         Next
-        For xj = 27 To 50
+        For xj = 27 To max
             ' Columns 27 to 50 get two letters. Int(xj / 26) is 1 across that range, so 27 becomes
             ' AA and 50 becomes AX.
             g.DrawString(Chr(Int(xj / 26) + 64) & Chr(xj Mod 26 + 64), numberFont, Brushes.White, xj * 32 + 3, 5)
