@@ -118,7 +118,7 @@ Public Class byou
             If jyoutai.Tag = "yuka" Or jyoutai.Tag = "moji" Then
                 wakutype = 1
             ElseIf jyoutai.Tag = "miti" Then
-                Dim kakudo As Object = Form1.kakudo(x, y) '方向を探る
+                Dim kakudo As Double = Form1.kakudo(x, y) '方向を探る
                 ' On the boundary angles 45, 135, 225 and 315, the earlier branch wins. Any angle
                 ' outside 0 to 360 leaves wakutype as it was passed in.
                 If (45 >= kakudo And kakudo >= 0) Or (360 >= kakudo And kakudo >= 315) Then
