@@ -25,7 +25,7 @@ Public Class byou
         'Now, draw squares correspond to the map array, 
         'yukanado(,)
 
-        'Step0 磁石
+        '磁石
         Dim row, column As Integer
         Dim mitibrush As SolidBrush
         ' Links are drawn before floors so a floor covers the middle of a bar. Each bar is 8 by 36
@@ -50,7 +50,7 @@ Public Class byou
                 End If
             Next
         Next
-        'Step1 塗る場所
+        '塗る場所
         Dim yukabrush As SolidBrush
         For row = 0 To 49
             For column = 0 To 49
@@ -98,7 +98,7 @@ Public Class byou
                 End If
             Next
         Next
-        'Step2 文字
+        '文字
         For row = 0 To 49
             For column = 0 To 49
 
@@ -113,7 +113,7 @@ Public Class byou
                 End If
             Next
         Next
-        'Step4 枠
+        '枠
         If wakuxx > 0 And wakuyy > 0 Then
             If jyoutai.Tag = "yuka" Or jyoutai.Tag = "moji" Then
                 wakutype = 1
@@ -152,7 +152,7 @@ Public Class byou
             Case 5
                 g.DrawRectangle(penwhite, wakuxx + 8, wakuyy + 24, 16, 16)
         End Select
-        'Step5 mask&Margin
+        'mask&Margin
         Dim blackbrush As New SolidBrush(Color.Black)
 
         ' This mask goes over the header strip after all map drawing, so bars and frames that
